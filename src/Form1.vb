@@ -414,7 +414,7 @@ Public Class Form1
             If Folders.Count Then
                 For Each Folder As String In Folders
                     ' Each line needs at least three "|" parts or the index throws.
-                    dgvFolders.Rows.Add(Folder.Split("|")(0), Folder.Split("|")(1), Folder.Split("|")(2))
+                    dgvFolders.Rows.Add(Folder.Split("|")(0), Folder.Split("|")(1), CBool(Folder.Split("|")(2)))
                 Next
             End If
         End If
