@@ -152,4 +152,153 @@ Public Class Form1Tests
             Assert.Null(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("*\Shell\Run_In_SandBox"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Job07_AddMapsAFolderAndKeepsIt()
+        Using window = OpenWindow("Enabled")
+            window.dgvFolders.Rows.Clear()
+            OnNextDialog(Sub(dialog) Fill(dialog, "/srv/in", "C:\in", True))
+            window.btnFolderAdd.PerformClick()
+            Assert.Equal({"/srv/in", "C:\in", "True"}, Cells(window, 0))
+        End Using
+        Using window As New Form1
+            window.LoadSettings()
+            Assert.Equal({"/srv/in", "C:\in", "True"}, Cells(window, 0))
+            Assert.IsType(Of Boolean)(window.dgvFolders.Rows(0).Cells(2).Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job07_AddRefusesAHostFolderAlreadyListed()
+        Using window = WindowWithOneFolder("", False)
+            Dim refused As Boolean
+            OnNextDialog(Sub(dialog)
+                             Fill(dialog, " /srv/in ", "", True)
+                             OnNextDialog(Sub(box)
+                                              refused = True
+                                              Click(box, "OK")
+                                          End Sub)
+                         End Sub)
+            window.btnFolderAdd.PerformClick()
+            Assert.True(refused)
+            Assert.Equal(1, window.dgvFolders.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job07_EditFillsTheDialogAndChangesTheRow()
+        Using window = WindowWithOneFolder("C:\in", True)
+            Dim shown As String = ""
+            OnNextDialog(Sub(dialog)
+                             With DirectCast(dialog, frmAddFolder)
+                                 shown = String.Join("|", .OK_Button.Text, .TextBox1.Text, .TextBox2.Text, .TextBox2.ReadOnly, .CheckBox1.Checked)
+                             End With
+                             Fill(dialog, "/srv/out", "", False)
+                         End Sub)
+            window.btnFolderEdit.PerformClick()
+            Assert.Equal("Apply|/srv/in|C:\in|False|True", shown)
+            Assert.Equal({"/srv/out", "", "False"}, Cells(window, 0))
+            Assert.StartsWith("/srv/out||False", GetSetting(Settings, "Settings", "Folders"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job07_DeleteAsksAndRemovesTheSelectedRow()
+        Using window = WindowWithOneFolder("", False)
+            Pump(300)
+            Assert.True(window.btnFolderDelete.Enabled)
+            OnNextDialog(Sub(box) Click(box, "Yes"))
+            window.btnFolderDelete.PerformClick()
+            Assert.Equal(0, window.dgvFolders.Rows.Count)
+            Assert.Equal("", GetSetting(Settings, "Settings", "Folders"))
+            Pump(300)
+            Assert.False(window.btnFolderDelete.Enabled)
+            Assert.False(window.btnFolderEdit.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job10_StartWritesTheWindowAsWsbForExplorer()
+        Using window As New Form1
+            UseStandIns("Enabled")
+            window.cbvGPU.Checked = True
+            window.tbRAM.Value = 2000
+            window.dgvFolders.Rows.Add("/srv/a&b", "", True)
+            window.LoginCommand.Text = "cmd /c ""<x>"""
+            Assert.True(window.RunSandBox(window.GetWSBConfiguration()))
+            Assert.Equal({"<Configuration>", "  <VGpu>True</VGpu>", "  <Networking>True</Networking>",
+                          "  <ClipboardRedirection>True</ClipboardRedirection>", "  <PrinterRedirection>False</PrinterRedirection>",
+                          "  <ProtectedClient>False</ProtectedClient>", "  <AudioInput>True</AudioInput>",
+                          "  <VideoInput>False</VideoInput>", "  <MemoryInMB>2000</MemoryInMB>",
+                          "<MappedFolders>", "  <MappedFolder>", "    <HostFolder>/srv/a&amp;b</HostFolder>",
+                          "    <SandboxFolder></SandboxFolder>", "    <ReadOnly>True</ReadOnly>", "  </MappedFolder>",
+                          "</MappedFolders>", "<LogonCommand>", "  <Command>cmd /c &quot;&lt;x&gt;&quot;</Command>",
+                          "</LogonCommand>", "</Configuration>"}, File.ReadAllLines(Path.Combine(StubDir, "last.wsb")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job10_NoFoldersOrCommandLeaveOutTheirBlocks()
+        Using window As New Form1
+            Dim wsb = window.GetWSBConfiguration()
+            Assert.DoesNotContain("<MappedFolders>", wsb)
+            Assert.DoesNotContain("<LogonCommand>", wsb)
+            Assert.Equal("</Configuration>", wsb.Last)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job12_FileArgumentOpensItsFolderInTheSandbox()
+        Dim folder = Path.Combine(StubDir, "docs")
+        Dim document = Path.Combine(folder, "a b.txt")
+        UseStandIns("Disabled")
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(document, "")
+        Assert.True(RunProgram(document, 10))
+        Assert.False(File.Exists(Path.Combine(StubDir, "last.wsb")))
+        UseStandIns("Enabled")
+        Assert.True(RunProgram(document, 60))
+        Dim wsb = File.ReadAllText(Path.Combine(StubDir, "last.wsb"))
+        Assert.Contains("<HostFolder>" & folder & "</HostFolder>", wsb)
+        Assert.Contains("<SandboxFolder>C:\StartUpRunInSandbox</SandboxFolder>", wsb)
+        Assert.Contains("<ReadOnly>True</ReadOnly>", wsb)
+        Assert.Contains("<Command>explorer.exe &quot;C:\StartUpRunInSandbox\a b.txt&quot;</Command>", wsb)
+    End Sub
+
+    ''' <summary>Starts the built program with a file argument; True when it ended within seconds.</summary>
+    Private Shared Function RunProgram(argument As String, seconds As Integer) As Boolean
+        Using program = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}""", Path.Combine(AppContext.BaseDirectory, "WindowsSandBoxLauncher.exe"), argument)) With {.UseShellExecute = False})
+            Return program.WaitForExit(seconds * 1000)
+        End Using
+    End Function
+
+    ''' <summary>The window with /srv/in alone in the grid, selected.</summary>
+    Private Shared Function WindowWithOneFolder(sandbox As String, isReadOnly As Boolean) As Form1
+        Dim window = OpenWindow("Enabled")
+        window.dgvFolders.Rows.Clear()
+        window.dgvFolders.Rows.Add("/srv/in", sandbox, isReadOnly)
+        window.dgvFolders.CurrentCell = window.dgvFolders.Rows(0).Cells(0)
+        Return window
+    End Function
+
+    Private Shared Sub Fill(dialog As Form, host As String, sandbox As String, isReadOnly As Boolean)
+        With DirectCast(dialog, frmAddFolder)
+            .TextBox1.Text = host
+            .CheckBox2.Checked = (sandbox = "")
+            .TextBox2.Text = sandbox
+            .CheckBox1.Checked = isReadOnly
+            .OK_Button.PerformClick()
+        End With
+    End Sub
+
+    Private Shared Function Cells(window As Form1, row As Integer) As String()
+        Return window.dgvFolders.Rows(row).Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)).ToArray
+    End Function
+
+    Private Shared Sub Pump(milliseconds As Integer)
+        Dim deadline = Date.Now.AddMilliseconds(milliseconds)
+        Do While Date.Now < deadline
+            Application.DoEvents()
+        Loop
+    End Sub
 End Class
