@@ -20,6 +20,17 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Job02_RunAsAdminStartsTheProgramAgainWithTheFirstArgument()
+        Dim document = Path.Combine(StubDir, "a.txt")
+        Using window As New Form1
+            UseStandIns("Enabled")
+            File.WriteAllText(document, "")
+            window.RunAsAdmin(Path.Combine(AppContext.BaseDirectory, "WindowsSandBoxLauncher.exe"), document, ProcessWindowStyle.Normal, True)
+            Assert.Contains("<Command>explorer.exe &quot;C:\StartUpRunInSandbox\a.txt&quot;</Command>", WaitForStandInFile("last.wsb", 60))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Job03_StatusFollowsDism()
         Using window As New Form1
             UseStandIns("Enabled")
@@ -64,11 +75,7 @@ Public Class Form1Tests
             OnNextDialog(Sub(box) Click(box, "Yes"))
             window.Activate_SandBox_InSystem(True)
             Assert.Equal("Enabled", File.ReadAllText(Path.Combine(StubDir, "feature")).Trim)
-            Dim deadline = Date.Now.AddSeconds(5)
-            Do Until File.Exists(Path.Combine(StubDir, "shutdown.log")) OrElse Date.Now > deadline
-                Threading.Thread.Sleep(100)
-            Loop
-            Assert.Equal("ShutDown /f /r /t 0", File.ReadAllText(Path.Combine(StubDir, "shutdown.log")).Trim)
+            Assert.Equal("ShutDown /f /r /t 0", WaitForStandInFile("shutdown.log", 5).Trim)
         End Using
     End Sub
 
@@ -270,6 +277,16 @@ Public Class Form1Tests
         Using program = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}""", Path.Combine(AppContext.BaseDirectory, "WindowsSandBoxLauncher.exe"), argument)) With {.UseShellExecute = False})
             Return program.WaitForExit(seconds * 1000)
         End Using
+    End Function
+
+    ''' <summary>What a stand-in wrote to its folder, once it has.</summary>
+    Private Shared Function WaitForStandInFile(name As String, seconds As Integer) As String
+        Dim deadline = Date.Now.AddSeconds(seconds)
+        Do Until File.Exists(Path.Combine(StubDir, name)) OrElse Date.Now > deadline
+            Threading.Thread.Sleep(100)
+        Loop
+        Threading.Thread.Sleep(100)
+        Return File.ReadAllText(Path.Combine(StubDir, name))
     End Function
 
     ''' <summary>The window with /srv/in alone in the grid, selected.</summary>
