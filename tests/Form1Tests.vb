@@ -11,10 +11,7 @@ Public Class Form1Tests
             Assert.NotNull(window.Icon)
             Assert.NotNull(window.btnFolderAdd.Image)
             Assert.StartsWith("Windows 10", window.ToolTip1.GetToolTip(window.PictureBox1))
-            Dim deadline = Date.Now.AddSeconds(5)
-            Do While window.Opacity < 1 AndAlso Date.Now < deadline
-                Application.DoEvents()
-            Loop
+            Pump(2000)
             Assert.Equal(1.0, window.Opacity)
         End Using
     End Sub
