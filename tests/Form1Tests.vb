@@ -2,6 +2,8 @@ Imports System.IO
 
 Public Class Form1Tests
     Private Const Settings As String = "Windows SandBox Launcher"
+    ''' <summary>The built program beside the tests (not the test runner's shadow copy).</summary>
+    Private Shared ReadOnly ProgramPath As String = Path.Combine(AppContext.BaseDirectory, "WindowsSandBoxLauncher.exe")
 
     <Fact>
     Public Sub Job01_WindowOpensAndFadesIn()
@@ -22,7 +24,7 @@ Public Class Form1Tests
         Using window As New Form1
             UseStandIns("Enabled")
             File.WriteAllText(document, "")
-            window.RunAsAdmin(Path.Combine(AppContext.BaseDirectory, "WindowsSandBoxLauncher.exe"), document, ProcessWindowStyle.Normal, True)
+            window.RunAsAdmin(ProgramPath, document, ProcessWindowStyle.Normal, True)
             Assert.Contains("<Command>explorer.exe &quot;C:\StartUpRunInSandbox\a.txt&quot;</Command>", WaitForStandInFile("last.wsb", 60))
         End Using
     End Sub
@@ -271,7 +273,7 @@ Public Class Form1Tests
 
     ''' <summary>Starts the built program with a file argument; True when it ended within seconds.</summary>
     Private Shared Function RunProgram(argument As String, seconds As Integer) As Boolean
-        Using program = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}""", Path.Combine(AppContext.BaseDirectory, "WindowsSandBoxLauncher.exe"), argument)) With {.UseShellExecute = False})
+        Using program = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}""", ProgramPath, argument)) With {.UseShellExecute = False})
             Return program.WaitForExit(seconds * 1000)
         End Using
     End Function
