@@ -31,8 +31,8 @@ Public Class Form1
                       4 + 16 + 32, Nothing) = MsgBoxResult.Yes Then
                 Try
                     ' The runas verb only elevates through the shell, so UseShellExecute must be
-                    ' True. The first argument is passed on so a file launch survives the restart.
-                    RunAsAdmin(Application.ExecutablePath, GetFirstStartArg, ProcessWindowStyle.Normal, True)
+                    ' True. The first argument goes on in quotes so a file launch survives the restart.
+                    RunAsAdmin(Application.ExecutablePath, If(GetFirstStartArg = "", "", """" & GetFirstStartArg & """"), ProcessWindowStyle.Normal, True)
                     End
                 Catch ex As Win32Exception
                     ' Elevation was cancelled, continue without admin rights.
@@ -277,6 +277,8 @@ Public Class Form1
             ' If the delete fails, control goes to the Catch and the function returns False even
             ' though the sandbox already started.
             IO.File.Delete(WSBFile)
+            ' The empty file GetTempFileName made, the name without ".wsb".
+            IO.File.Delete(IO.Path.ChangeExtension(WSBFile, Nothing))
             Return True
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -435,9 +437,11 @@ Public Class Form1
     ''' <summary>Check if app in Shell Context Menu.</summary>
     ''' <returns>Returns True if context menu exist.</returns>
     Public Function IsContextMenuExist() As Boolean
-        If IsNothing(My.Computer.Registry.ClassesRoot.OpenSubKey("*\shell\Run_In_Sandbox")) Then
+        Dim MenuKey As RegistryKey = My.Computer.Registry.ClassesRoot.OpenSubKey("*\shell\Run_In_Sandbox")
+        If IsNothing(MenuKey) Then
             Return False
         End If
+        MenuKey.Close()
         Return True
     End Function
 

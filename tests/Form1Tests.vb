@@ -30,6 +30,26 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Job02_YesAtThePromptRestartsWithTheWholePath()
+        Dim document = Path.Combine(StubDir, "my docs", "a b.txt")
+        UseStandIns("Enabled")
+        ' The user nobody is no admin; it reaches this run's display through a readable copy of its key.
+        Dim start As New ProcessStartInfo("setpriv", String.Format("--reuid=nobody --regid=nogroup --clear-groups mono ""{0}"" ""{1}""", ProgramPath, document)) With {.UseShellExecute = False}
+        start.EnvironmentVariables("XAUTHORITY") = Path.Combine(StubDir, "Xauthority")
+        File.WriteAllBytes(start.EnvironmentVariables("XAUTHORITY"), File.ReadAllBytes(Environment.GetEnvironmentVariable("XAUTHORITY")))
+        Dim first = Process.Start(start)
+        Process.Start("xdotool", "search --sync --onlyvisible --name ^Yes$ mousemove --window %1 9 9 click 1").WaitForExit(30000)
+        Dim deadline = Date.Now.AddSeconds(30)
+        Dim restarted As String() = Nothing
+        Do While restarted Is Nothing AndAlso Date.Now < deadline
+            restarted = Directory.GetDirectories("/proc").Where(Function(pid) pid <> "/proc/" & first.Id AndAlso File.Exists(pid & "/cmdline")).
+                Select(Function(pid) File.ReadAllText(pid & "/cmdline").Split(ChrW(0)).Concat({pid}).ToArray).FirstOrDefault(Function(args) args.Any(Function(arg) arg.StartsWith(Path.Combine(StubDir, "my"))))
+        Loop
+        Process.GetProcessById(CInt(restarted.Last.Substring(6))).Kill()
+        Assert.Equal(document, restarted(Array.IndexOf(restarted, ProgramPath) + 1))
+    End Sub
+
+    <Fact>
     Public Sub Job03_StatusFollowsDism()
         Using window As New Form1
             UseStandIns("Enabled")
