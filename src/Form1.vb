@@ -25,10 +25,9 @@ Public Class Form1
         Label1.Text = "Version: " & Application.ProductVersion
 
         If Not IsAdministrator() Then
-            ' The style 4 + 16 + 32 combines the YesNo, Critical and Question flags.
             If MsgBox(Application.ProductName & " require admin rights to check sandbox status." & vbNewLine & vbNewLine &
                       "Restart application with admin rights?",
-                      4 + 16 + 32, Nothing) = MsgBoxResult.Yes Then
+                      MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation, Nothing) = MsgBoxResult.Yes Then
                 Try
                     ' The runas verb only elevates through the shell, so UseShellExecute must be
                     ' True. The first argument goes on in quotes so a file launch survives the restart.
@@ -135,7 +134,7 @@ Public Class Form1
                     For Each Row As DataGridViewRow In dgvFolders.Rows
                         ' Only the host folder is compared, and only with the trimmed input.
                         If Row.Cells(0).Value = frmAddFolder.TextBox1.Text.Trim Then
-                            MsgBox("This Host Folder already added before.", 48, Nothing)
+                            MsgBox("This Host Folder already added before.", MsgBoxStyle.Exclamation, Nothing)
                             Exit Sub
                         End If
                     Next
@@ -152,7 +151,7 @@ Public Class Form1
     ''' <param name="e">Form</param>
     Private Sub btnFolderDelete_Click(sender As Object, e As EventArgs) Handles btnFolderDelete.Click
         If dgvFolders.CurrentRow IsNot Nothing Then
-            If MsgBox("Do you want to delete selected folder?", 4) = MsgBoxResult.Yes Then
+            If MsgBox("Do you want to delete selected folder?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 ' MultiSelect is off, so CurrentRow is the single selected row.
                 dgvFolders.Rows.Remove(dgvFolders.CurrentRow)
                 dgvFolders.ClearSelection()
@@ -213,7 +212,7 @@ Public Class Form1
                             "Please wait until completion." & vbNewLine &
                             "Upon request to restart the system, pless 'Y'" & vbNewLine &
                             "System restart may be required." &
-                            vbNewLine & vbNewLine & "Activate?", 4 + 32, Nothing) = MsgBoxResult.Yes Then
+                            vbNewLine & vbNewLine & "Activate?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Nothing) = MsgBoxResult.Yes Then
                 ' The process ends after the attempt whatever the result.
                 Activate_SandBox_InSystem(True)
                 End
@@ -253,11 +252,11 @@ Public Class Form1
             If Output.Contains("The operation completed successfully") Then
                 Beep()
                 If MsgBox("Windows Sandbox successfully enabled." & vbNewLine & vbNewLine &
-                          "RESTART THE SYSTEM NOW.?", 4 + 64, Nothing) = MsgBoxResult.Yes Then
+                          "RESTART THE SYSTEM NOW.?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, Nothing) = MsgBoxResult.Yes Then
                     ' /f forces apps to close, /r restarts, and /t 0 means no delay.
                     Process.Start("ShutDown", "/f /r /t 0")
                 End If
-            Else : MsgBox("Something went wrong. Please enable Windows Sandbox manually via system applet.", 16, Nothing)
+            Else : MsgBox("Something went wrong. Please enable Windows Sandbox manually via system applet.", MsgBoxStyle.Critical, Nothing)
             End If
         End With
     End Sub
@@ -484,14 +483,14 @@ Public Class Form1
         ' elevated.
         If Output.ToLower.Contains("error: 740") Then
             MsgBox("Sandbox status check failed." & vbNewLine & vbNewLine &
-                   "To check if the SandBox is installed on the system, you need to run the software as an administrator.", 48, Nothing)
+                   "To check if the SandBox is installed on the system, you need to run the software as an administrator.", MsgBoxStyle.Exclamation, Nothing)
             Label3.Text = "SandBox Check Failed"
             Return False
         End If
         ' 87 is treated as the feature being absent on this machine.
         If Output.ToLower.Contains("error: 87") Then
             MsgBox("The Sandbox feature is unavailable on this machine." & vbNewLine & vbNewLine &
-                   "This application will be terminaled.", 48, Nothing)
+                   "This application will be terminaled.", MsgBoxStyle.Exclamation, Nothing)
             Label3.Text = "SandBox Unavailable"
             Return False
         End If
