@@ -108,7 +108,7 @@ Public Class Form1
     ''' <summary>Update RAM Value Label.</summary>
     ''' <param name="sender">Form</param>
     ''' <param name="e">Form</param>
-    Private Sub TrackBar1_Scroll(sender As Object, e As EventArgs) Handles tbRAM.Scroll, tbRAM.ValueChanged
+    Private Sub tbRAM_Scroll(sender As Object, e As EventArgs) Handles tbRAM.Scroll, tbRAM.ValueChanged
         ' The value is in MB and shown as decimal GB, e.g. 4500 gives "4.50 GB". The designer
         ' range is 0 to 32000.
         Label2.Text = (tbRAM.Value / 1000).ToString("0.00") & " GB"
@@ -288,8 +288,8 @@ Public Class Form1
     ''' <summary>Generating SandBox params from GUI settings.</summary>
     ''' <returns>Returns list of SandBox params</returns>
     Public Function GetWSBConfiguration() As List(Of String)
-        Dim WSBFile As New List(Of String)
-        With WSBFile
+        Dim WSBList As New List(Of String)
+        With WSBList
             .Add("<Configuration>")
             ' Boolean.ToString writes True or False.
             .Add(String.Format("  <VGpu>{0}</VGpu>", cbvGPU.Checked))
@@ -322,7 +322,7 @@ Public Class Form1
 
             .Add("</Configuration>")
         End With
-        Return WSBFile
+        Return WSBList
     End Function
 
     ''' <summary>Save GUI settings.</summary>
@@ -387,9 +387,9 @@ Public Class Form1
 
         ' cbAddTOMenu is left out, so saving everything never touches the context-menu registry
         ' keys.
-        Dim CustomControsList() As Control = {cbvGPU, cbNetwork, cbClipboard,
+        Dim CustomControlsList() As Control = {cbvGPU, cbNetwork, cbClipboard,
         cbPrinters, cbProtectClient, cbAudio, cbVideo, tbRAM, dgvFolders, LoginCommand}
-        For Each Control As Control In CustomControsList
+        For Each Control As Control In CustomControlsList
             SaveSettings(Control)
         Next
     End Sub
