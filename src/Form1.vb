@@ -268,7 +268,7 @@ Public Class Form1
         Try
             ' The .wsb extension lets explorer open the file through the sandbox file association.
             Dim WSBFile As String = IO.Path.GetTempFileName() & ".wsb"
-            IO.File.WriteAllLines(WSBFile, WSBList.ToArray, System.Text.Encoding.UTF8)
+            IO.File.WriteAllLines(WSBFile, WSBList, System.Text.Encoding.UTF8)
             Process.Start("explorer", WSBFile)
             ' Gives the sandbox time to read the file before it is deleted; deleting sooner would
             ' remove the configuration before it is read.
@@ -398,15 +398,15 @@ Public Class Form1
     Public Sub LoadSettings()
         ' GetSetting returns the strings "True" or "False", which convert implicitly. These
         ' defaults must match Button2_Click and the designer.
-        cbvGPU.Checked = (GetSetting("Windows SandBox Launcher", "Settings", "vGPU", CStr(False)))
-        cbNetwork.Checked = (GetSetting("Windows SandBox Launcher", "Settings", "Network", CStr(True)))
-        cbClipboard.Checked = (GetSetting("Windows SandBox Launcher", "Settings", "Clipboard", CStr(True)))
-        cbPrinters.Checked = (GetSetting("Windows SandBox Launcher", "Settings", "Printers", CStr(False)))
-        cbProtectClient.Checked = (GetSetting("Windows SandBox Launcher", "Settings", "ProtectedClient", CStr(False)))
-        cbAudio.Checked = (GetSetting("Windows SandBox Launcher", "Settings", "Audio", CStr(True)))
-        cbVideo.Checked = (GetSetting("Windows SandBox Launcher", "Settings", "Video", CStr(False)))
+        cbvGPU.Checked = GetSetting("Windows SandBox Launcher", "Settings", "vGPU", "False")
+        cbNetwork.Checked = GetSetting("Windows SandBox Launcher", "Settings", "Network", "True")
+        cbClipboard.Checked = GetSetting("Windows SandBox Launcher", "Settings", "Clipboard", "True")
+        cbPrinters.Checked = GetSetting("Windows SandBox Launcher", "Settings", "Printers", "False")
+        cbProtectClient.Checked = GetSetting("Windows SandBox Launcher", "Settings", "ProtectedClient", "False")
+        cbAudio.Checked = GetSetting("Windows SandBox Launcher", "Settings", "Audio", "True")
+        cbVideo.Checked = GetSetting("Windows SandBox Launcher", "Settings", "Video", "False")
         ' A stored value outside the designer range of 0 to 32000 makes the Value setter throw.
-        tbRAM.Value = CInt(GetSetting("Windows SandBox Launcher", "Settings", "RAM", CStr(0)))
+        tbRAM.Value = CInt(GetSetting("Windows SandBox Launcher", "Settings", "RAM", "0"))
 
         Dim FolderList As String = GetSetting("Windows SandBox Launcher", "Settings", "Folders", "")
         If FolderList <> "" Then
