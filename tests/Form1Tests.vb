@@ -6,7 +6,7 @@ Public Class Form1Tests
     Private Shared ReadOnly ProgramPath As String = Path.Combine(AppContext.BaseDirectory, "WindowsSandBoxLauncher.exe")
 
     <Fact>
-    Public Sub Job01_WindowOpensAndFadesIn()
+    Public Sub WindowOpensAndFadesIn()
         Using window = OpenWindow("Enabled")
             Assert.Equal("Windows SandBox Launcher", window.Text)
             Assert.Equal("Version: 1.0.0", window.Label1.Text)
@@ -19,7 +19,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job02_RunAsAdminStartsTheProgramAgainWithTheFirstArgument()
+    Public Sub RunAsAdminStartsTheProgramAgainWithTheFirstArgument()
         Dim document = Path.Combine(StubDir, "a.txt")
         Using window As New Form1
             UseStandIns("Enabled")
@@ -30,7 +30,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job02_YesAtThePromptRestartsWithTheWholePath()
+    Public Sub YesAtThePromptRestartsWithTheWholePath()
         Dim document = Path.Combine(StubDir, "my docs", "a b.txt")
         UseStandIns("Enabled")
         ' The user nobody is no admin; it reaches this run's display through a readable copy of its key.
@@ -50,7 +50,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job03_StatusFollowsDism()
+    Public Sub StatusFollowsDism()
         Using window As New Form1
             UseStandIns("Enabled")
             Assert.True(window.IsSandBoxActive())
@@ -62,7 +62,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job03_DisabledFeatureLocksTheOptions()
+    Public Sub DisabledFeatureLocksTheOptions()
         Using window = OpenWindow("Disabled")
             Assert.Equal("Enable", window.Button1.Text)
             Assert.Equal(Color.Maroon, window.Label3.BackColor)
@@ -73,7 +73,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job03_AbsentFeatureIsReportedUnavailable()
+    Public Sub AbsentFeatureIsReportedUnavailable()
         Using window As New Form1
             UseStandIns("Absent")
             Dim shown As Boolean
@@ -88,7 +88,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job04_EnableRunsDismThenRestart()
+    Public Sub EnableRunsDismThenRestart()
         Using window As New Form1
             UseStandIns("Disabled")
             OnNextDialog(Sub(box) Click(box, "Yes"))
@@ -99,7 +99,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job04_FailedEnableAsksForNoRestart()
+    Public Sub FailedEnableAsksForNoRestart()
         Using window As New Form1
             UseStandIns("Absent")
             Dim shown As Boolean
@@ -114,7 +114,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job05_OptionsAreSavedAndRestored()
+    Public Sub OptionsAreSavedAndRestored()
         Using window As New Form1
             window.cbvGPU.Checked = True
             window.cbNetwork.Checked = False
@@ -129,7 +129,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job06_RamIsShownInGbSavedAndRestored()
+    Public Sub RamIsShownInGbSavedAndRestored()
         Using window As New Form1
             window.tbRAM.Value = 4500
             Assert.Equal("4.50 GB", window.Label2.Text)
@@ -141,7 +141,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job08_LogonCommandIsSavedAndRestored()
+    Public Sub LogonCommandIsSavedAndRestored()
         Using window As New Form1
             window.LoginCommand.Text = "cmd /c start notepad"
         End Using
@@ -152,7 +152,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job09_ResetRestoresDefaultsButKeepsTheCommand()
+    Public Sub ResetRestoresDefaultsButKeepsTheCommand()
         Using window = OpenWindow("Enabled")
             window.cbvGPU.Checked = True
             window.cbAudio.Checked = False
@@ -168,7 +168,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job11_ContextMenuKeysFollowTheCheckBox()
+    Public Sub ContextMenuKeysFollowTheCheckBox()
         Using window As New Form1
             window.cbAddTOMenu.Checked = True
             Dim command = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("*\Shell\Run_In_SandBox\command")
@@ -180,7 +180,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job07_AddMapsAFolderAndKeepsIt()
+    Public Sub AddMapsAFolderAndKeepsIt()
         Using window = OpenWindow("Enabled")
             window.dgvFolders.Rows.Clear()
             OnNextDialog(Sub(dialog) Fill(dialog, "/srv/in", "C:\in", True))
@@ -195,7 +195,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job07_AddRefusesAHostFolderAlreadyListed()
+    Public Sub AddRefusesAHostFolderAlreadyListed()
         Using window = WindowWithOneFolder("", False)
             Dim refused As Boolean
             OnNextDialog(Sub(dialog)
@@ -212,7 +212,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job07_EditFillsTheDialogAndChangesTheRow()
+    Public Sub EditFillsTheDialogAndChangesTheRow()
         Using window = WindowWithOneFolder("C:\in", True)
             Dim shown As String = ""
             OnNextDialog(Sub(dialog)
@@ -229,7 +229,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job07_DeleteAsksAndRemovesTheSelectedRow()
+    Public Sub DeleteAsksAndRemovesTheSelectedRow()
         Using window = WindowWithOneFolder("", False)
             Pump(300)
             Assert.True(window.btnFolderDelete.Enabled)
@@ -244,7 +244,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job10_StartWritesTheWindowAsWsbForExplorer()
+    Public Sub StartWritesTheWindowAsWsbForExplorer()
         Using window As New Form1
             UseStandIns("Enabled")
             window.cbvGPU.Checked = True
@@ -264,7 +264,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job10_NoFoldersOrCommandLeaveOutTheirBlocks()
+    Public Sub NoFoldersOrCommandLeaveOutTheirBlocks()
         Using window As New Form1
             Dim wsb = window.GetWSBConfiguration()
             Assert.DoesNotContain("<MappedFolders>", wsb)
@@ -274,7 +274,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Job12_FileArgumentOpensItsFolderInTheSandbox()
+    Public Sub FileArgumentOpensItsFolderInTheSandbox()
         Dim folder = Path.Combine(StubDir, "docs")
         Dim document = Path.Combine(folder, "a b.txt")
         UseStandIns("Disabled")
