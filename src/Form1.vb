@@ -191,7 +191,7 @@ Public Class Form1
     End Sub
 
     ''' <summary>Visual effect for links.</summary>
-    Private Sub Label4_MouseEnter(sender As Object, e As EventArgs) Handles Label1.MouseEnter, Label4.MouseEnter, Label5.MouseEnter
+    Private Sub Links_MouseEnter(sender As Object, e As EventArgs) Handles Label1.MouseEnter, Label4.MouseEnter, Label5.MouseEnter
         If sender.name = Label5.Name Then
             sender.ForeColor = Color.Blue
         Else
@@ -200,7 +200,7 @@ Public Class Form1
     End Sub
 
     ''' <summary>Visual effect for links.</summary>
-    Private Sub Label4_MouseLeave(sender As Object, e As EventArgs) Handles Label1.MouseLeave, Label4.MouseLeave, Label5.MouseLeave
+    Private Sub Links_MouseLeave(sender As Object, e As EventArgs) Handles Label1.MouseLeave, Label4.MouseLeave, Label5.MouseLeave
         sender.ForeColor = Color.Gray
     End Sub
 
